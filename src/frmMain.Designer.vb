@@ -313,6 +313,7 @@ Partial Class frmMain
         '
         'ctlImage
         '
+        Me.ctlImage.AllowDrop = True
         Me.ctlImage.BackgroundImage = My.Resources.Resources.picts_32
         Me.ctlImage.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
         Me.ctlImage.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D

@@ -123,7 +123,7 @@ Public Class frmMain
 
         Catch ex As Exception
             'file load probably failed,so reset the form
-            MessageBox.Show(String.Format("The file:{0} could not be loaded. Please ensure the file is a valid image file.", openFile.FileName), "Issue", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(String.Format("The file:{0} could not be loaded. Please ensure the file is a valid image file.", pstrPath), "Issue", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Reset()
         End Try
 
@@ -876,7 +876,16 @@ Public Class frmMain
 
     Private Sub ctlImage_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragDrop
 
-        LoadImage(e.Data.GetData(DataFormats.FileDrop))
+        LoadImage(CType(e.Data.GetData(DataFormats.FileDrop), String())(0))
+
+    End Sub
+
+    Private Sub ctlImage_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ctlImage.DragEnter
+
+        'accept a copy of dropped files
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        End If
 
     End Sub
 

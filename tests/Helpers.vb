@@ -55,10 +55,17 @@ Friend Module Helpers
     End Function
 
     ''' <summary>
-    ''' Clicks Do and pumps messages until the run has ended (Save is on again).
+    ''' Clicks Do and waits for the run to end.
     ''' </summary>
     Friend Function Panchromate(ByVal pobjForm As frmMain) As Bitmap
         pobjForm.cmdDo.PerformClick()
+        Return WaitForRun(pobjForm)
+    End Function
+
+    ''' <summary>
+    ''' Pumps messages until the run has ended (Save is on again); returns the image shown.
+    ''' </summary>
+    Friend Function WaitForRun(ByVal pobjForm As frmMain) As Bitmap
         Dim dtmEnd As Date = Date.Now.AddSeconds(30)
         Do Until pobjForm.cmdSave.Enabled OrElse Date.Now > dtmEnd
             Application.DoEvents()
@@ -66,6 +73,16 @@ Friend Module Helpers
         Loop
         Assert.True(pobjForm.cmdSave.Enabled, "the run did not end")
         Return New Bitmap(pobjForm.ctlImage.BackgroundImage)
+    End Function
+
+    Friend Function CountPixels(ByVal pobjImage As Bitmap, ByVal pobjColour As Color) As Integer
+        Dim intCount As Integer = 0
+        For intY As Integer = 0 To pobjImage.Height - 1
+            For intX As Integer = 0 To pobjImage.Width - 1
+                If pobjImage.GetPixel(intX, intY).ToArgb = pobjColour.ToArgb Then intCount += 1
+            Next
+        Next
+        Return intCount
     End Function
 
     ''' <summary>
