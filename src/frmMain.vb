@@ -349,9 +349,9 @@ Public Class frmMain
 
                     If rdoBlackWhite.Checked = True Then
 
-                        If objQIOriginal.GetPixel(intX, intY) = Color.Black Then
+                        If objQIOriginal.GetPixel(intX, intY).ToArgb = Color.Black.ToArgb Then
                             objQIFlattened.SetPixel(intX, intY, Color.Black)
-                        ElseIf objQIOriginal.GetPixel(intX, intY) = Color.White Then
+                        ElseIf objQIOriginal.GetPixel(intX, intY).ToArgb = Color.White.ToArgb Then
                             objQIFlattened.SetPixel(intX, intY, Color.White)
                         Else
                             ' Black and white pass through; everything else splits at darkness 50,
