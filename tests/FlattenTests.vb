@@ -114,10 +114,8 @@ Public Class FlattenTests
             objForm.ctlSizeBar.Value = pintSize
             Dim objResult As Bitmap = Panchromate(objForm)
             Assert.Equal(pintPixels, CountPixels(objResult, objForm.ctlDark.BackColor))
-            Dim lstColumns As New List(Of Integer)
-            For intX As Integer = 0 To 20
-                If Enumerable.Range(0, 21).Any(Function(y) objResult.GetPixel(intX, y).ToArgb = objForm.ctlDark.BackColor.ToArgb) Then lstColumns.Add(intX)
-            Next
+            Dim intLine As Integer = objForm.ctlDark.BackColor.ToArgb
+            Dim lstColumns As List(Of Integer) = Enumerable.Range(0, 21).Where(Function(x) Enumerable.Range(0, 21).Any(Function(y) objResult.GetPixel(x, y).ToArgb = intLine)).ToList()
             Assert.Equal(pintSpan, lstColumns.Count)
             Assert.Contains(10, lstColumns)
         End Using

@@ -6,15 +6,22 @@ Public Class JobTests
         Return MakeImage(40, 30, Sub(g) g.FillRectangle(Brushes.Black, 10, 10, 10, 10))
     End Function
 
+    ''' <summary>
+    ''' The black square is shown, Do and Copy are on, Revert and Save off.
+    ''' </summary>
+    Private Shared Sub AssertLoaded(ByVal pobjForm As frmMain)
+        Assert.Equal(Color.Black.ToArgb, New Bitmap(pobjForm.ctlImage.BackgroundImage).GetPixel(15, 15).ToArgb)
+        Assert.True(pobjForm.cmdDo.Enabled)
+        Assert.True(pobjForm.cmdCopy.Enabled)
+        Assert.False(pobjForm.cmdRevert.Enabled)
+        Assert.False(pobjForm.cmdSave.Enabled)
+    End Sub
+
     <Fact>
     Public Sub OpenLoadsImageWithDoOnAndRevertAndSaveOff()
         Using objForm As frmMain = StartMainForm()
             Assert.Equal({"Open"}, OpenFile(objForm, BlackSquare()))
-            Assert.Equal(Color.Black.ToArgb, New Bitmap(objForm.ctlImage.BackgroundImage).GetPixel(15, 15).ToArgb)
-            Assert.True(objForm.cmdDo.Enabled)
-            Assert.True(objForm.cmdCopy.Enabled)
-            Assert.False(objForm.cmdRevert.Enabled)
-            Assert.False(objForm.cmdSave.Enabled)
+            AssertLoaded(objForm)
         End Using
     End Sub
 
@@ -47,9 +54,7 @@ Public Class JobTests
             RaiseOn(objForm.ctlImage, "OnDragEnter", objArgs)
             Assert.Equal(DragDropEffects.Copy, objArgs.Effect)
             RaiseOn(objForm.ctlImage, "OnDragDrop", objArgs)
-            Assert.Equal(Color.Black.ToArgb, New Bitmap(objForm.ctlImage.BackgroundImage).GetPixel(15, 15).ToArgb)
-            Assert.True(objForm.cmdDo.Enabled)
-            Assert.False(objForm.cmdSave.Enabled)
+            AssertLoaded(objForm)
         End Using
     End Sub
 
