@@ -2,9 +2,9 @@ Public Class FlattenTests
 
     ''' <summary>
     ''' Opens a strip of the given colours, four pixels wide each, runs the chosen mode with
-    ''' CHKdEBUG on (the flattened image is shown) and returns what each colour became.
+    ''' CHKdEBUG on (the flattened image is shown) and returns what each colour became, as ARGB values.
     ''' </summary>
-    Private Shared Function Flatten(ByVal pMode As Func(Of frmMain, RadioButton), ByVal ParamArray pobjColours() As Color) As Color()
+    Private Shared Function Flatten(ByVal pMode As Func(Of frmMain, RadioButton), ByVal ParamArray pobjColours() As Color) As Integer()
         Using objForm As frmMain = StartMainForm()
             OpenFile(objForm, MakeImage(pobjColours.Length * 4, 2, Sub(g)
                                                                          For intIndex As Integer = 0 To pobjColours.Length - 1
@@ -14,7 +14,7 @@ Public Class FlattenTests
             pMode(objForm).Checked = True
             objForm.CHKdEBUG.Checked = True
             Dim objResult As Bitmap = Panchromate(objForm)
-            Return Enumerable.Range(0, pobjColours.Length).Select(Function(i) Color.FromArgb(objResult.GetPixel(i * 4 + 1, 0).ToArgb)).ToArray()
+            Return Enumerable.Range(0, pobjColours.Length).Select(Function(i) objResult.GetPixel(i * 4 + 1, 0).ToArgb).ToArray()
         End Using
     End Function
 
@@ -42,19 +42,19 @@ Public Class FlattenTests
 
     <Fact>
     Public Sub StandardModeCutsOffLightAndDarkAndPicksStrongestChannelBetween()
-        Dim objResult() As Color = Flatten(Function(f) f.rdoColour,
+        Dim intResult() As Integer = Flatten(Function(f) f.rdoColour,
                                            Color.FromArgb(240, 240, 240), Color.FromArgb(20, 20, 20), Color.FromArgb(200, 60, 60),
                                            Color.FromArgb(60, 200, 60), Color.FromArgb(60, 60, 200), Color.FromArgb(128, 128, 128), Color.FromArgb(60, 150, 150))
         Assert.Equal({Color.White, Color.DarkBlue, Color.FromArgb(200, 50, 50), Color.FromArgb(50, 200, 50), Color.FromArgb(50, 50, 200),
-                      Color.FromArgb(200, 50, 50), Color.FromArgb(50, 200, 50)}.Select(Function(c) c.ToArgb), objResult.Select(Function(c) c.ToArgb))
+                      Color.FromArgb(200, 50, 50), Color.FromArgb(50, 200, 50)}.Select(Function(c) c.ToArgb), intResult)
     End Sub
 
     <Fact>
     Public Sub DetailedModeCutsOffLightAndDarkAndSplitsEachChannelBetween()
-        Dim objResult() As Color = Flatten(Function(f) f.rdoColour2,
+        Dim intResult() As Integer = Flatten(Function(f) f.rdoColour2,
                                            Color.FromArgb(240, 240, 240), Color.FromArgb(20, 20, 20), Color.FromArgb(200, 100, 130), Color.FromArgb(127, 128, 0))
         Assert.Equal({Color.White, Color.Black, Color.FromArgb(150, 50, 150), Color.FromArgb(50, 150, 50)}.Select(Function(c) c.ToArgb),
-                     objResult.Select(Function(c) c.ToArgb))
+                     intResult)
     End Sub
 
     <Fact>
@@ -67,9 +67,9 @@ Public Class FlattenTests
             ' darkness 0, 45 and 100
             Dim objColours() As Color = {Color.White, Color.FromArgb(140, 140, 140), Color.Black}
             Assert.Equal({Color.FromArgb(130, 30, 70), Color.FromArgb(160, 60, 40), Color.FromArgb(0, 0, 0)}.Select(Function(c) c.ToArgb),
-                         Flatten(Function(f) f.rdoColour, objColours).Select(Function(c) c.ToArgb))
+                         Flatten(Function(f) f.rdoColour, objColours))
             Assert.Equal({Color.FromArgb(110, 10, 90), Color.FromArgb(150, 50, 50), Color.FromArgb(0, 0, 0)}.Select(Function(c) c.ToArgb),
-                         Flatten(Function(f) f.rdoColour2, objColours).Select(Function(c) c.ToArgb))
+                         Flatten(Function(f) f.rdoColour2, objColours))
         Finally
             objSettings.Reload()
         End Try

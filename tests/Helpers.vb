@@ -14,7 +14,7 @@ Friend Module Helpers
     Friend Function StartMainForm() As frmMain
         Dim objApplication As Object = Global.Panchromatic.My.MyProject.Application
         Dim objType As Type = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase)
-        objApplication.GetType().GetMethod("OnCreateMainForm", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objApplication, Nothing)
+        objType.GetMethod("OnCreateMainForm", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(objApplication, Nothing)
         Dim objForm As frmMain = CType(objType.GetProperty("MainForm", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(objApplication), frmMain)
         objForm.Show()
         Application.DoEvents()
