@@ -309,8 +309,12 @@ Public Class frmMain
             eState = PanState.Finished
 
         Catch ex As Exception
-            MessageBox.Show(ex.ToString)
-            Reset()
+            'the form and its timer belong to the UI thread, so report and reset there
+            Me.Invoke(Sub()
+                          tmrUpdate.Stop()
+                          MessageBox.Show(ex.ToString)
+                          Reset()
+                      End Sub)
         End Try
 
     End Sub

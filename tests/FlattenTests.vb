@@ -76,6 +76,32 @@ Public Class FlattenTests
     End Sub
 
     <Fact>
+    Public Sub ThresholdThatIsNoNumberEndsTheRunWithTheErrorAndTheFormReset()
+        Dim objSettings As Global.Panchromatic.Settings = Global.Panchromatic.My.Settings
+        Try
+            objSettings("UseDefaultModeBrightness") = False
+            objSettings("Mode2BrightnessThresholds") = New Specialized.StringCollection From {"x"}
+            Using objForm As frmMain = StartMainForm()
+                OpenFile(objForm, MakeImage(4, 2, Sub(g) g.Clear(Color.Gray)))
+                Dim lstCaptions As List(Of String) = AnswerDialogs(Sub()
+                                                                        objForm.cmdDo.PerformClick()
+                                                                        Dim dtmEnd As Date = Date.Now.AddSeconds(2.5)
+                                                                        Do Until Date.Now > dtmEnd
+                                                                            Application.DoEvents()
+                                                                            Threading.Thread.Sleep(20)
+                                                                        Loop
+                                                                    End Sub, Sub(f) f.Close())
+                Assert.Equal(1, lstCaptions.Count)
+                Assert.False(objForm.tmrUpdate.Enabled, "the preview timer still runs")
+                Assert.True(objForm.cmdDo.Enabled)
+                Assert.False(objForm.cmdSave.Enabled)
+            End Using
+        Finally
+            objSettings.Reload()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OnlyChangeOfModeOrImageFlattensAgain()
         Dim objSettings As Global.Panchromatic.Settings = Global.Panchromatic.My.Settings
         Try

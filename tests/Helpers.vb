@@ -50,6 +50,9 @@ Friend Module Helpers
     ''' dialog and of any message that follows.
     ''' </summary>
     Friend Function OpenFile(ByVal pobjForm As frmMain, ByVal pstrPath As String) As List(Of String)
+        ' Mono's dialog can deadlock when accepted while it makes thumbnails of the images in the
+        ' folder it opens in, so it opens in an empty one.
+        pobjForm.openFile.InitialDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         pobjForm.openFile.FileName = pstrPath
         Return AnswerDialogs(Sub() pobjForm.cmdOpen.PerformClick(), Sub(f) f.AcceptButton.PerformClick(), Sub(f) f.Close())
     End Function
