@@ -17,7 +17,7 @@ Public Class QuikImage
     Private mImage As Bitmap
     Private mWidth, mHeight As Integer
 
-    Public Sub New(ByVal pobjImage As Image)
+    Public Sub New(ByVal pobjImage As Image, Optional ByVal pblnOwned As Boolean = False)
         mImage = CType(pobjImage, Bitmap)
         mWidth = mImage.Width
         mHeight = mImage.Height
@@ -32,12 +32,14 @@ Public Class QuikImage
             g.Dispose()
             mImage = CType(newBitmap.Clone, Bitmap)
             newBitmap.Dispose()
+            ' A bitmap handed over to this image is no longer used once replaced.
+            If pblnOwned Then pobjImage.Dispose()
         End If
         Lock()
     End Sub
 
     Public Sub New(ByVal path As String)
-        Me.New(New Bitmap(path))
+        Me.New(New Bitmap(path), True)
     End Sub
 
     Public Sub New(ByVal width As Integer, ByVal height As Integer)

@@ -99,9 +99,9 @@ Public Class frmMain
 
                 'the other images to be used are initially a copy of 
                 'the original image [then processed from there]
-                objQIFlattened = New QuikImage(CType(imgOriginalImage.Clone, Image))
+                objQIFlattened = New QuikImage(CType(imgOriginalImage.Clone, Image), True)
                 Application.DoEvents()
-                objQIOutlined = New QuikImage(CType(imgOriginalImage.Clone, Image))
+                objQIOutlined = New QuikImage(CType(imgOriginalImage.Clone, Image), True)
                 Application.DoEvents()
 
                 'enable user friendly flow of the application by
@@ -330,7 +330,7 @@ Public Class frmMain
         'takes the image and flattens the colours in it according to set
         'parameters and then updates the quimagaes to reflect this
 
-        objQIFlattened = New QuikImage(CType(imgOriginalImage.Clone, Image))
+        objQIFlattened = New QuikImage(CType(imgOriginalImage.Clone, Image), True)
 
         For intY As Integer = objQIOriginal.Height - 1 To 0 Step -1
 
