@@ -77,10 +77,14 @@ Public Class frmMain
                 strFileName = pstrPath
 
                 'load image from file location
+                Dim imgPrevious As Image = imgOriginalImage
                 imgOriginalImage = New Bitmap(pstrPath)
 
                 'assign image to control
                 ctlImage.BackgroundImage = imgOriginalImage
+
+                'the previous image is no longer shown, so release it and its file
+                If imgPrevious IsNot Nothing Then imgPrevious.Dispose()
 
                 'needed to keep the GUI updated from the current thread
                 Application.DoEvents()
@@ -137,7 +141,7 @@ Public Class frmMain
 
         'set the sizemode of the pic box to stretch the image to fit it, or
         'center it if it is too small to need stretching
-        Dim objImage As Image = CType(ctlImage.BackgroundImage.Clone, Image)
+        Dim objImage As Image = ctlImage.BackgroundImage
 
         'if the image is smaller than the ctlImage control in both height and width...
         If objImage.Height < ctlImage.Height AndAlso objImage.Width < ctlImage.Width Then
@@ -521,6 +525,7 @@ Public Class frmMain
 
             'detect the colour of the pixel above the current one for the crossover 
             objPotentialPixelColour = objQIFlattened.GetPixel(intX, 1)
+            intEachColourCount = 0
 
             ' A line is drawn only when the colour changes after at least one repeat. For a column
             ' A, A, B the mark goes on the B pixel. For A, B, A the count is zero at the second
@@ -583,6 +588,7 @@ Public Class frmMain
 
             'detect the colour of the pixel above the current one for the crossover 
             objPotentialPixelColour = objQIFlattened.GetPixel(1, intY)
+            intEachColourCount = 0
 
             For intX As Integer = 0 To objQIOriginal.Width - 1
 
@@ -755,7 +761,7 @@ Public Class frmMain
                              AndAlso Not (intYOff = 2 And intXOff = 2) _
                              AndAlso Not (intYOff = 2 And intXOff = -1) _
                              AndAlso Not (intYOff = -1 And intXOff = 2) Then
-                            pobjQuickImage.SetPixel(pintX + intXOff, pintY + intYOff, pobjColour)
+                            Try : pobjQuickImage.SetPixel(pintX + intXOff, pintY + intYOff, pobjColour) : Catch : End Try
                         End If
 
                     Next
@@ -781,7 +787,7 @@ Public Class frmMain
                              AndAlso Not (intYOff = 3 And intXOff = -2) _
                              AndAlso Not (intYOff = -2 And intXOff = 3) Then
 
-                            pobjQuickImage.SetPixel(pintX + intXOff, pintY + intYOff, pobjColour)
+                            Try : pobjQuickImage.SetPixel(pintX + intXOff, pintY + intYOff, pobjColour) : Catch : End Try
 
                         End If
 
