@@ -85,11 +85,7 @@ Public Class FlattenTests
                 OpenFile(objForm, MakeImage(4, 2, Sub(g) g.Clear(Color.Gray)))
                 Dim lstCaptions As List(Of String) = AnswerDialogs(Sub()
                                                                         objForm.cmdDo.PerformClick()
-                                                                        Dim dtmEnd As Date = Date.Now.AddSeconds(2.5)
-                                                                        Do Until Date.Now > dtmEnd
-                                                                            Application.DoEvents()
-                                                                            Threading.Thread.Sleep(20)
-                                                                        Loop
+                                                                        Pump(2.5)
                                                                     End Sub, Sub(f) f.Close())
                 Assert.Equal(1, lstCaptions.Count)
                 Assert.False(objForm.tmrUpdate.Enabled, "the preview timer still runs")

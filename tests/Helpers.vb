@@ -50,12 +50,25 @@ Friend Module Helpers
     ''' dialog and of any message that follows.
     ''' </summary>
     Friend Function OpenFile(ByVal pobjForm As frmMain, ByVal pstrPath As String) As List(Of String)
-        ' Mono's dialog can deadlock when accepted while it makes thumbnails of the images in the
-        ' folder it opens in, so it opens in an empty one.
-        pobjForm.openFile.InitialDirectory = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         pobjForm.openFile.FileName = pstrPath
-        Return AnswerDialogs(Sub() pobjForm.cmdOpen.PerformClick(), Sub(f) f.AcceptButton.PerformClick(), Sub(f) f.Close())
+        ' Mono's dialog makes thumbnails of the file's folder on a thread that waits for the UI
+        ' thread, and can deadlock when accepted before they are made, so it stays open a while.
+        Return AnswerDialogs(Sub() pobjForm.cmdOpen.PerformClick(), Sub(f)
+                                                                         Pump(0.5)
+                                                                         f.AcceptButton.PerformClick()
+                                                                     End Sub, Sub(f) f.Close())
     End Function
+
+    ''' <summary>
+    ''' Handles the form's messages for the given time.
+    ''' </summary>
+    Friend Sub Pump(ByVal pdblSeconds As Double)
+        Dim dtmEnd As Date = Date.Now.AddSeconds(pdblSeconds)
+        Do Until Date.Now > dtmEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
 
     ''' <summary>
     ''' Clicks Do and waits for the run to end.
