@@ -36,7 +36,7 @@ Partial Class frmMain
         Me.rdoColour2 = New System.Windows.Forms.RadioButton
         Me.rdoColour = New System.Windows.Forms.RadioButton
         Me.rdoBlackWhite = New System.Windows.Forms.RadioButton
-        Me.CHKdEBUG = New System.Windows.Forms.CheckBox
+        Me.chkDebug = New System.Windows.Forms.CheckBox
         Me.cmdDo = New System.Windows.Forms.Button
         Me.ctlIcon2 = New System.Windows.Forms.PictureBox
         Me.ctlIcon1 = New System.Windows.Forms.PictureBox
@@ -143,7 +143,7 @@ Partial Class frmMain
         Me.Panel2.Controls.Add(Me.rdoColour2)
         Me.Panel2.Controls.Add(Me.rdoColour)
         Me.Panel2.Controls.Add(Me.rdoBlackWhite)
-        Me.Panel2.Controls.Add(Me.CHKdEBUG)
+        Me.Panel2.Controls.Add(Me.chkDebug)
         Me.Panel2.Controls.Add(Me.cmdDo)
         Me.Panel2.Controls.Add(Me.ctlIcon2)
         Me.Panel2.Controls.Add(Me.ctlIcon1)
@@ -214,16 +214,16 @@ Partial Class frmMain
         Me.rdoBlackWhite.TabIndex = 22
         Me.rdoBlackWhite.UseVisualStyleBackColor = True
         '
-        'CHKdEBUG
+        'chkDebug
         '
-        Me.CHKdEBUG.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.CHKdEBUG.AutoSize = True
-        Me.CHKdEBUG.Location = New System.Drawing.Point(530, 67)
-        Me.CHKdEBUG.Name = "CHKdEBUG"
-        Me.CHKdEBUG.Size = New System.Drawing.Size(15, 14)
-        Me.CHKdEBUG.TabIndex = 16
-        Me.CHKdEBUG.UseVisualStyleBackColor = True
-        Me.CHKdEBUG.Visible = False
+        Me.chkDebug.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.chkDebug.AutoSize = True
+        Me.chkDebug.Location = New System.Drawing.Point(530, 67)
+        Me.chkDebug.Name = "chkDebug"
+        Me.chkDebug.Size = New System.Drawing.Size(15, 14)
+        Me.chkDebug.TabIndex = 16
+        Me.chkDebug.UseVisualStyleBackColor = True
+        Me.chkDebug.Visible = False
         '
         'cmdDo
         '
@@ -366,7 +366,7 @@ Partial Class frmMain
     Friend WithEvents colourPicker As System.Windows.Forms.ColorDialog
     Friend WithEvents tmrUpdate As System.Windows.Forms.Timer
     Friend WithEvents ctlDark As System.Windows.Forms.Button
-    Friend WithEvents CHKdEBUG As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDebug As System.Windows.Forms.CheckBox
     Friend WithEvents rdoColour2 As System.Windows.Forms.RadioButton
     Friend WithEvents rdoColour As System.Windows.Forms.RadioButton
     Friend WithEvents ctlIcon1 As System.Windows.Forms.PictureBox

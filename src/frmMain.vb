@@ -673,8 +673,8 @@ Public Class frmMain
             If eState = PanState.Finished Then
 
                 'show final result of operations
-                If CHKdEBUG.Checked Then
-                    ' CHKdEBUG is created hidden, so by default the outline result is shown.
+                If chkDebug.Checked Then
+                    ' chkDebug is created hidden, so by default the outline result is shown.
                     ctlImage.BackgroundImage = CType(objQIFlattened.Image, Image)
                 Else
                     ctlImage.BackgroundImage = CType(objQIOutlined.Image, Image)

@@ -2,7 +2,7 @@ Public Class FlattenTests
 
     ''' <summary>
     ''' Opens a strip of the given colours, four pixels wide each, runs the chosen mode with
-    ''' CHKdEBUG on (the flattened image is shown) and returns what each colour became, as ARGB values.
+    ''' chkDebug on (the flattened image is shown) and returns what each colour became, as ARGB values.
     ''' </summary>
     Private Shared Function Flatten(ByVal pMode As Func(Of frmMain, RadioButton), ByVal ParamArray pobjColours() As Color) As Integer()
         Using objForm As frmMain = StartMainForm()
@@ -12,7 +12,7 @@ Public Class FlattenTests
                                                                          Next
                                                                      End Sub))
             pMode(objForm).Checked = True
-            objForm.CHKdEBUG.Checked = True
+            objForm.chkDebug.Checked = True
             Dim objResult As Bitmap = Panchromate(objForm)
             Return Enumerable.Range(0, pobjColours.Length).Select(Function(i) objResult.GetPixel(i * 4 + 1, 0).ToArgb).ToArray()
         End Using
@@ -33,7 +33,7 @@ Public Class FlattenTests
             Assert.Equal(intLine, objResult.GetPixel(5, 8).ToArgb)
             Assert.Equal(intLine, objResult.GetPixel(30, 20).ToArgb)
             Assert.Equal(intLine, objResult.GetPixel(35, 15).ToArgb)
-            objForm.CHKdEBUG.Checked = True
+            objForm.chkDebug.Checked = True
             objResult = Panchromate(objForm)
             Assert.Equal({Color.White.ToArgb, Color.LightYellow.ToArgb, Color.Black.ToArgb, Color.DarkBlue.ToArgb},
                          {objResult.GetPixel(1, 1).ToArgb, objResult.GetPixel(8, 8).ToArgb, objResult.GetPixel(32, 30).ToArgb, objResult.GetPixel(40, 15).ToArgb})
@@ -105,7 +105,7 @@ Public Class FlattenTests
                 ' darkness 45: Standard's default gives red, its default thresholds (150, 50, 50)
                 Dim strPath As String = MakeImage(4, 2, Sub(g) g.Clear(Color.FromArgb(140, 140, 140)))
                 OpenFile(objForm, strPath)
-                objForm.CHKdEBUG.Checked = True
+                objForm.chkDebug.Checked = True
                 Assert.Equal(Color.FromArgb(200, 50, 50).ToArgb, Panchromate(objForm).GetPixel(1, 1).ToArgb)
                 objSettings("UseDefaultModeBrightness") = False
                 objForm.ctlDark.BackColor = Color.Green
