@@ -987,19 +987,19 @@ Public Class frmMain
     ''' <summary>
     ''' Setting Checked raises CheckedChanged, so clicking an icon also marks a flatten as needed.
     ''' </summary>
-    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon1.Click
+    Private Sub ctlIcon1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon1.Click
 
         rdoBlackWhite.Checked = True
 
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon2.Click
+    Private Sub ctlIcon2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon2.Click
 
         rdoColour.Checked = True
 
     End Sub
 
-    Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon3.Click
+    Private Sub ctlIcon3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctlIcon3.Click
 
         rdoColour2.Checked = True
 
