@@ -306,7 +306,7 @@ Public Class frmMain
                 blnIsFlattenNeeded = False
             End If
 
-            objQIOutlined = New QuikImage(CType(objQIFlattened.Image, Image))
+            objQIOutlined = New QuikImage(objQIFlattened.Image)
             eState = PanState.Outlining
             DoOutlining()
             ' Set last; the timer tick acts on it.
@@ -659,10 +659,10 @@ Public Class frmMain
                         ctlImage.BackgroundImage = CType(imgOriginalImage.Clone, Image)
 
                     Case PanState.Flattening
-                        ctlImage.BackgroundImage = CType(objQIFlattened.Image, Image)
+                        ctlImage.BackgroundImage = objQIFlattened.Image
 
                     Case PanState.Outlining
-                        ctlImage.BackgroundImage = CType(objQIOutlined.Image, Image)
+                        ctlImage.BackgroundImage = objQIOutlined.Image
 
                 End Select
 
@@ -675,9 +675,9 @@ Public Class frmMain
                 'show final result of operations
                 If chkDebug.Checked Then
                     ' chkDebug is created hidden, so by default the outline result is shown.
-                    ctlImage.BackgroundImage = CType(objQIFlattened.Image, Image)
+                    ctlImage.BackgroundImage = objQIFlattened.Image
                 Else
-                    ctlImage.BackgroundImage = CType(objQIOutlined.Image, Image)
+                    ctlImage.BackgroundImage = objQIOutlined.Image
                 End If
 
                 'enable revert and save if process has just finished
