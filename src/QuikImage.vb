@@ -30,8 +30,7 @@ Public Class QuikImage
             Dim g As Graphics = Graphics.FromImage(newBitmap)
             g.DrawImage(mImage, New Rectangle(0, 0, newBitmap.Width, newBitmap.Height))
             g.Dispose()
-            mImage = CType(newBitmap.Clone, Bitmap)
-            newBitmap.Dispose()
+            mImage = newBitmap
             ' A bitmap handed over to this image is no longer used once replaced.
             If pblnOwned Then pobjImage.Dispose()
         End If

@@ -329,16 +329,12 @@ Public Class frmMain
     ''' </summary>
     Private Sub DoColourFlatten()
 
-        Dim objPixelColour As Color
-
         'takes the image and flattens the colours in it according to set
         'parameters and then updates the quimagaes to reflect this
 
         objQIFlattened = New QuikImage(CType(imgOriginalImage.Clone, Image), True)
 
         For intY As Integer = objQIOriginal.Height - 1 To 0 Step -1
-
-            objPixelColour = objQIOriginal.GetPixel(objQIOriginal.Width - 1, intY)
 
             For intX As Integer = objQIOriginal.Width - 1 To 0 Step -1
 
