@@ -406,7 +406,7 @@ Public Class frmMain
                             If blnDone = False Then
                                 ' Reached when the darkness is at or above every threshold, or
                                 ' when the list is empty.
-                                objQIFlattened.SetPixel(intX, intY, Color.FromArgb(0, 0, 0))
+                                objQIFlattened.SetPixel(intX, intY, Color.Black)
                             End If
 
                         End If
@@ -446,7 +446,7 @@ Public Class frmMain
 
                             'black if no match was found
                             If blnDone = False Then
-                                objQIFlattened.SetPixel(intX, intY, Color.FromArgb(0, 0, 0))
+                                objQIFlattened.SetPixel(intX, intY, Color.Black)
                             End If
 
                         End If
